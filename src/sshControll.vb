@@ -146,7 +146,7 @@ Public Class sshControll
         ' InvokeRequired required compares the thread ID of the
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
-        If Me.ListBox1.InvokeRequired Then
+        If Me.InvokeRequired Then
             Dim d As New SetTextCallback(AddressOf SetText)
             Me.Invoke(d, New Object() {e})
         Else
