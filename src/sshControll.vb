@@ -37,7 +37,7 @@ Public Class sshControll
         saveFormHmin = Me.Height
         saveFormW = Me.Width
         saveFormH = Me.Height
-        saveLabel1_abst = Label1.Location.Y - Panel1.Location.Y + Panel1.Height
+        saveLabel1_abst = Label1.Location.Y - (Panel1.Location.Y + Panel1.Height)
         saveLabel1_x = Label1.Location.X
         Using chIp As New class_checkip
             chIp.checkip()
@@ -370,7 +370,7 @@ Public Class sshControll
             aktHoeheListe = ListBox1.Height
             aktHoeheListe += zahlI
             Panel1.Height += CInt(zahlI)
-            RichTextBox2.Location = New Point(saveLabel1_abst + Panel1.Height + Panel1.Location.Y, saveLabel1_x)
+            RichTextBox2.Location = New Point(saveLabel1_x, saveLabel1_abst + Panel1.Height + Panel1.Location.Y)
             ListBox1.Items.Add("nachher " & ListBox1.Height.ToString)
         Else
             ListBox1.Items.Add("minus " & zahlI.ToString)
