@@ -36,12 +36,13 @@ Public Class ProzessTests
         ' "Achtung! Sie brauchen eine Verbindung zum Internet."
         OK_klicken()
         Dim fenster As String() = {}
+        Dim hilfsprogramm = Function() Process.GetProcessesByName("ixriro_procress").Any(Function(h) h.StartTime > p.StartTime)
         For i = 1 To 300
             fenster = Fenster_mit_Namen("galsaNia").Except(vorher).ToArray()
-            If fenster.Length > 0 AndAlso Process.GetProcessesByName("ixriro_procress").Length > 0 Then Exit For
+            If fenster.Length > 0 AndAlso hilfsprogramm() Then Exit For
             Thread.Sleep(100)
         Next
-        Assert.NotEmpty(Process.GetProcessesByName("ixriro_procress"))
+        Assert.True(hilfsprogramm())
 
         Schliessen(fenster.Single())
         Assert.True(p.WaitForExit(20000))
