@@ -42,13 +42,18 @@ Friend Module Programm
         Fenster.Invoke(aktion)
     End Sub
 
-    ''' <summary>Asks bedingung on the window's thread until it holds, for 20 seconds at most.</summary>
-    Friend Function Warten(ByVal bedingung As Func(Of Boolean)) As Boolean
+    ''' <summary>Asks bedingung until it holds, for 20 seconds at most.</summary>
+    Friend Function Bis(ByVal bedingung As Func(Of Boolean)) As Boolean
         For i = 1 To 200
-            If CBool(Fenster.Invoke(bedingung)) Then Return True
+            If bedingung() Then Return True
             Thread.Sleep(100)
         Next
         Return False
+    End Function
+
+    ''' <summary>Asks bedingung on the window's thread until it holds, for 20 seconds at most.</summary>
+    Friend Function Warten(ByVal bedingung As Func(Of Boolean)) As Boolean
+        Return Bis(Function() CBool(Fenster.Invoke(bedingung)))
     End Function
 
     ''' <summary>On the UI thread: a timer answers the next boxes and dialogs, one answer each, in place of answers still open.</summary>
@@ -94,11 +99,10 @@ Friend Module Programm
     ''' <summary>Clicks the OK button of a box of another process.</summary>
     Friend Sub OK_klicken()
         Dim ok As String() = {}
-        For i = 1 To 300
-            ok = Fenster_mit_Namen("OK")
-            If ok.Length > 0 Then Exit For
-            Thread.Sleep(100)
-        Next
+        Bis(Function()
+                ok = Fenster_mit_Namen("OK")
+                Return ok.Length > 0
+            End Function)
         Process.Start("xdotool", "mousemove --window " & ok(0) & " 5 5 click 1").WaitForExit()
     End Sub
 

@@ -37,21 +37,15 @@ Public Class ProzessTests
         OK_klicken()
         Dim fenster As String() = {}
         Dim hilfsprogramm = Function() Process.GetProcessesByName("ixriro_procress").Any(Function(h) h.StartTime > p.StartTime)
-        For i = 1 To 300
-            fenster = Fenster_mit_Namen("galsaNia").Except(vorher).ToArray()
-            If fenster.Length > 0 AndAlso hilfsprogramm() Then Exit For
-            Thread.Sleep(100)
-        Next
-        Assert.True(hilfsprogramm())
+        Assert.True(Bis(Function()
+                            fenster = Fenster_mit_Namen("galsaNia").Except(vorher).ToArray()
+                            Return fenster.Length > 0 AndAlso hilfsprogramm()
+                        End Function))
 
         Schliessen(fenster.Single())
         Assert.True(p.WaitForExit(20000))
         ' A killed helper is left as a zombie until init reaps it.
-        For i = 1 To 200
-            If Process.GetProcessesByName("ixriro_procress").Length = 0 Then Exit For
-            Thread.Sleep(100)
-        Next
-        Assert.Empty(Process.GetProcessesByName("ixriro_procress"))
+        Assert.True(Bis(Function() Process.GetProcessesByName("ixriro_procress").Length = 0))
     End Sub
 
 End Class
