@@ -28,6 +28,7 @@ Public Class class_FolderDialog
                                     & Environment.NewLine)
             End Try
         End If
+        objFolderDialog.Dispose()
     End Sub
 #Region "IDisposable Support"
     Private disposedValue As Boolean = False

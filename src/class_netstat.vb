@@ -13,6 +13,8 @@ Public Class class_netstat
 
     Public Sub holeVerbindungen()
         Try
+            checkVorhanden.Clear()
+            ListeDel.Clear()
 
 
             Dim outPut As String
@@ -25,6 +27,7 @@ Public Class class_netstat
             myProcess.Start()
             outPut = myProcess.StandardOutput.ReadToEnd()
             myProcess.WaitForExit()
+            myProcess.Dispose()
             ergeb = outPut.Split(Chr(13))
             Dim zaehler As String = 0
             For Each entry In ergeb

@@ -46,7 +46,7 @@ Public Class class_save_read
             fs.Write(info, 0, info.Length)
             fs.Dispose()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -98,6 +98,7 @@ Public Class class_save_read
     End Function
     Public Function checkPerPASS(ByVal inputPfad, ByVal inputPassKlartext) As Boolean
         Dim passOnHD = leseIniK_Crypt(inputPfad)
+        If passOnHD = "" Then Return False
         If passOnHD.Trim = inputPassKlartext Then
             Return True
         Else

@@ -29,6 +29,7 @@ Public Class DateienTests
             Assert.False(sr.checkPerAPOP("<1234.5678@server>", datei, md5("<1234.5678@server>Falsch")))
             ' Without a stored password nothing passes.
             File.Delete(datei)
+            Assert.False(sr.checkPerPASS(datei, ""))
             Assert.False(sr.checkPerAPOP("<1234.5678@server>", datei, md5("<1234.5678@server>")))
         End Using
     End Sub

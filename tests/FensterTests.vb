@@ -137,7 +137,8 @@ Public Class FensterTests
         server.Start()
         Dim client As New TcpClient("127.0.0.1", 22)
         Dim gegenueber = server.AcceptTcpClient()
-        Dim lokal = client.Client.LocalEndPoint.ToString()
+        Dim punkt As IPEndPoint = client.Client.LocalEndPoint
+        Dim lokal = punkt.ToString()
         Dim zeile = Function(r As DataGridViewRow) CStr(r.Cells(3).Value) = lokal
         Auf(Sub()
                 f.TextBox1.Text = "C:\cygwin"
@@ -148,15 +149,36 @@ Public Class FensterTests
         Dim gefunden = f.DGV.Rows.Cast(Of DataGridViewRow).Single(zeile)
         Assert.Equal({"TCP", lokal, "127.0.0.1:22", "ESTABLISHED"}, Enumerable.Range(2, 4).Select(Function(i) CStr(gefunden.Cells(i).Value)))
 
+        ' One class_netstat scanning again and again: the connection that stays, goes and comes
+        ' back on the same port is listed while it is there, and each scan ends in anz.
+        Dim liste As New SortedList, meldungen = 0
+        Dim netstat As New class_netstat(liste)
+        AddHandler netstat.anz, Sub(e) meldungen += 1
+        Dim scannen = Sub(offen As Boolean)
+                          netstat.holeVerbindungen()
+                          Assert.Equal(offen, liste.Contains("TCP" & lokal & "127.0.0.1:22"))
+                      End Sub
+        scannen(True)
+        scannen(True)
+
         ' Closed at once (RST), without TIME_WAIT: the next scan finds it no more.
         For Each s In {client.Client, gegenueber.Client}
             s.LingerState = New LingerOption(True, 0)
             s.Close()
         Next
-        server.Stop()
         Auf(Sub() Klicken(f.TabControl1))
         Assert.True(Warten(Function() Not f.Label4.Visible))
         Assert.DoesNotContain(f.DGV.Rows.Cast(Of DataGridViewRow), zeile)
+
+        scannen(False)
+        client = New TcpClient(punkt)
+        client.Connect(IPAddress.Loopback, 22)
+        gegenueber = server.AcceptTcpClient()
+        scannen(True)
+        Assert.Equal(4, meldungen)
+        server.Stop()
+        client.Close()
+        gegenueber.Close()
     End Sub
 
 End Class
