@@ -1,55 +1,55 @@
 Public Class class_UserArgs
-    Private _angelegt As String
-    Private _name As String
-    Private _keyart As String
-    Private _key As String
+    Private _protokoll As String
+    Private _local As String
+    Private _fremd As String
+    Private _status As String
     Private _datum As String
     Public Sub New()
 
     End Sub
-    Public Sub New(ByVal angelegtI, ByVal nameI, ByVal keyartI, ByVal keyI, ByVal datumI)
-        _angelegt = angelegtI
-        _name = nameI
-        _keyart = keyartI
-        _key = keyI
+    Public Sub New(ByVal protokollI, ByVal localI, ByVal fremdI, ByVal statusI, ByVal datumI)
+        _protokoll = protokollI
+        _local = localI
+        _fremd = fremdI
+        _status = statusI
         _datum = datumI
     End Sub
     Property protokoll() As String
         Get
-            Return _angelegt
+            Return _protokoll
         End Get
         Set(ByVal Value As String)
-            _angelegt = Value
+            _protokoll = Value
         End Set
     End Property
 
 
     Property local() As String
         Get
-            Return _name
+            Return _local
         End Get
         Set(ByVal Value As String)
-            _name = Value
+            _local = Value
         End Set
     End Property
 
 
     Property fremd() As String
         Get
-            Return _keyart
+            Return _fremd
         End Get
         Set(ByVal Value As String)
-            _keyart = Value
+            _fremd = Value
         End Set
     End Property
 
 
     Property status() As String
         Get
-            Return _key
+            Return _status
         End Get
         Set(ByVal Value As String)
-            _key = Value
+            _status = Value
         End Set
     End Property
 
