@@ -4,83 +4,83 @@ Public Class class_adressbuch
 
 
     Public Sub erstelleAdressbuch()
-        Dim myDGVX As DataGridViewTextBoxColumn
-        Dim myDGVX5 As DataGridViewTextBoxColumn
-        Dim myDGVX6 As DataGridViewTextBoxColumn
-        Dim myDGVX7 As DataGridViewTextBoxColumn
-        Dim myDGVX2 As DataGridViewTextBoxColumn
-        Dim myDGVX3 As DataGridViewTextBoxColumn
+        Dim myDGVAngelegt As DataGridViewTextBoxColumn
+        Dim myDGVProtokoll As DataGridViewTextBoxColumn
+        Dim myDGVLokal As DataGridViewTextBoxColumn
+        Dim myDGVFremd As DataGridViewTextBoxColumn
+        Dim myDGVNr As DataGridViewTextBoxColumn
+        Dim myDGVStatus As DataGridViewTextBoxColumn
         Dim colSum As Integer = 0
-        myDGVX2 = New DataGridViewTextBoxColumn
-        myDGVX7 = New DataGridViewTextBoxColumn
-        myDGVX = New DataGridViewTextBoxColumn
-        myDGVX5 = New DataGridViewTextBoxColumn
-        myDGVX6 = New DataGridViewTextBoxColumn
-        myDGVX3 = New DataGridViewTextBoxColumn
+        myDGVNr = New DataGridViewTextBoxColumn
+        myDGVFremd = New DataGridViewTextBoxColumn
+        myDGVAngelegt = New DataGridViewTextBoxColumn
+        myDGVProtokoll = New DataGridViewTextBoxColumn
+        myDGVLokal = New DataGridViewTextBoxColumn
+        myDGVStatus = New DataGridViewTextBoxColumn
 
 
-        myDGVX2.Name = "Nr"
-        myDGVX2.DataPropertyName = "Id"
-        myDGVX2.ReadOnly = True
-        myDGVX2.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        myDGVX2.Resizable = DataGridViewTriState.False
-        myDGVX2.Width = 25
+        myDGVNr.Name = "Nr"
+        myDGVNr.DataPropertyName = "Id"
+        myDGVNr.ReadOnly = True
+        myDGVNr.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        myDGVNr.Resizable = DataGridViewTriState.False
+        myDGVNr.Width = 25
         colSum += 25
 
-        myDGVX.Name = "Angelegt"
-        myDGVX.DataPropertyName = "datum"
-        myDGVX.ReadOnly = True
-        myDGVX.Resizable = DataGridViewTriState.False
-        myDGVX.Width = 120
+        myDGVAngelegt.Name = "Angelegt"
+        myDGVAngelegt.DataPropertyName = "datum"
+        myDGVAngelegt.ReadOnly = True
+        myDGVAngelegt.Resizable = DataGridViewTriState.False
+        myDGVAngelegt.Width = 120
         colSum += 120
 
-        myDGVX5.Name = "Protokoll"
-        myDGVX5.DataPropertyName = "proto"
-        myDGVX5.ReadOnly = True
-        myDGVX5.Resizable = DataGridViewTriState.False
-        myDGVX5.Width = 80
+        myDGVProtokoll.Name = "Protokoll"
+        myDGVProtokoll.DataPropertyName = "proto"
+        myDGVProtokoll.ReadOnly = True
+        myDGVProtokoll.Resizable = DataGridViewTriState.False
+        myDGVProtokoll.Width = 80
         colSum += 80
 
-        myDGVX6.Name = "Lokale Adresse"
-        myDGVX6.DataPropertyName = "localaddress"
-        myDGVX6.ReadOnly = True
-        myDGVX6.Resizable = DataGridViewTriState.False
-        myDGVX6.Width = 120
+        myDGVLokal.Name = "Lokale Adresse"
+        myDGVLokal.DataPropertyName = "localaddress"
+        myDGVLokal.ReadOnly = True
+        myDGVLokal.Resizable = DataGridViewTriState.False
+        myDGVLokal.Width = 120
         colSum += 120
 
-        myDGVX7.Name = "Fremde Adresse"
-        myDGVX7.DataPropertyName = "fremdadress"
-        myDGVX7.ReadOnly = True
-        myDGVX7.Resizable = DataGridViewTriState.False
+        myDGVFremd.Name = "Fremde Adresse"
+        myDGVFremd.DataPropertyName = "fremdadress"
+        myDGVFremd.ReadOnly = True
+        myDGVFremd.Resizable = DataGridViewTriState.False
 
 
-        myDGVX3.Name = "Status"
-        myDGVX3.DataPropertyName = "status"
-        myDGVX3.ReadOnly = True
-        myDGVX3.Resizable = DataGridViewTriState.False
-        myDGVX3.Width = 120
+        myDGVStatus.Name = "Status"
+        myDGVStatus.DataPropertyName = "status"
+        myDGVStatus.ReadOnly = True
+        myDGVStatus.Resizable = DataGridViewTriState.False
+        myDGVStatus.Width = 120
         colSum += 120
 
-        myDGVX7.Width = ((My.Forms.sshControll.DGV.Width) - (colSum)) - 3
+        myDGVFremd.Width = ((My.Forms.sshControll.DGV.Width) - (colSum)) - 3
 
-        My.Forms.sshControll.DGV.Columns.Add(myDGVX2)
-        My.Forms.sshControll.DGV.Columns.Add(myDGVX)
-        My.Forms.sshControll.DGV.Columns.Add(myDGVX5)
-        My.Forms.sshControll.DGV.Columns.Add(myDGVX6)
-        My.Forms.sshControll.DGV.Columns.Add(myDGVX7)
-        My.Forms.sshControll.DGV.Columns.Add(myDGVX3)
+        My.Forms.sshControll.DGV.Columns.Add(myDGVNr)
+        My.Forms.sshControll.DGV.Columns.Add(myDGVAngelegt)
+        My.Forms.sshControll.DGV.Columns.Add(myDGVProtokoll)
+        My.Forms.sshControll.DGV.Columns.Add(myDGVLokal)
+        My.Forms.sshControll.DGV.Columns.Add(myDGVFremd)
+        My.Forms.sshControll.DGV.Columns.Add(myDGVStatus)
 
     End Sub
-    Public Sub addRows(ByVal w1 As Object, ByVal w2 As Object, ByVal w3 As Object, ByVal w4 As Object, ByVal w5 As Object)
+    Public Sub addRows(ByVal datum As Object, ByVal protokoll As Object, ByVal local As Object, ByVal fremd As Object, ByVal status As Object)
         Dim myRow As Integer
         My.Forms.sshControll.DGV.Rows.Add()
         myRow = My.Forms.sshControll.DGV.RowCount - 1
         My.Forms.sshControll.DGV(0, myRow).Value = (myRow + 1).ToString
-        My.Forms.sshControll.DGV(1, myRow).Value = w1
-        My.Forms.sshControll.DGV(2, myRow).Value = w2
-        My.Forms.sshControll.DGV(3, myRow).Value = w3
-        My.Forms.sshControll.DGV(4, myRow).Value = w4
-        My.Forms.sshControll.DGV(5, myRow).Value = w5
+        My.Forms.sshControll.DGV(1, myRow).Value = datum
+        My.Forms.sshControll.DGV(2, myRow).Value = protokoll
+        My.Forms.sshControll.DGV(3, myRow).Value = local
+        My.Forms.sshControll.DGV(4, myRow).Value = fremd
+        My.Forms.sshControll.DGV(5, myRow).Value = status
     End Sub
     Public Sub delAllRows()
         Dim alleZeilenAnzahl As Integer
