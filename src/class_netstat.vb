@@ -28,8 +28,8 @@ Public Class class_netstat
             outPut = myProcess.StandardOutput.ReadToEnd()
             myProcess.WaitForExit()
             myProcess.Dispose()
-            ergeb = outPut.Split(Chr(13))
-            Dim zaehler As String = 0
+            ergeb = outPut.Split(ControlChars.Cr)
+            Dim zaehler As Integer = 0
             For Each entry In ergeb
                 If zaehler > 3 And (ergeb(zaehler).ToLower.IndexOf(":ssh") > -1 Or ergeb(zaehler).ToLower.IndexOf(":22") > -1) Then
                     Do While ergeb(zaehler).IndexOf("  ") > -1
@@ -38,16 +38,16 @@ Public Class class_netstat
 
                     Dim dta = ergeb(zaehler).Split(" ")
                     If dta.Length > 1 Then
-                        Dim keyDate = dta(1) + dta(2) + dta(3)
-                        If listeProzesse.Contains(keyDate) = False Then
-                            listeProzesse.Add(keyDate, _
+                        Dim keyVerbindung = dta(1) + dta(2) + dta(3)
+                        If listeProzesse.Contains(keyVerbindung) = False Then
+                            listeProzesse.Add(keyVerbindung, _
                             New class_UserArgs(dta(1), dta(2), dta(3), dta(4), Now.ToString))
                         Else
-                            If listeProzesse.Contains(keyDate) And listeProzesse(keyDate).status <> dta(4) Then
-                                listeProzesse(keyDate).status = dta(4)
+                            If listeProzesse.Contains(keyVerbindung) And listeProzesse(keyVerbindung).status <> dta(4) Then
+                                listeProzesse(keyVerbindung).status = dta(4)
                             End If
                         End If
-                        checkVorhanden.Add(keyDate, Now)
+                        checkVorhanden.Add(keyVerbindung, Now)
                     End If
                 End If
                 zaehler += 1
