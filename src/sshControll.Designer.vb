@@ -57,7 +57,7 @@ Partial Class sshControll
         Me.timer_ip = New System.Windows.Forms.Timer(Me.components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ReadNetstatBeendenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GalsaNiaBeendenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.timer_start = New System.Windows.Forms.Timer(Me.components)
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
@@ -372,7 +372,7 @@ Partial Class sshControll
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.ReadNetstatBeendenToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.GalsaNiaBeendenToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.ShowImageMargin = False
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(200, 48)
@@ -383,11 +383,11 @@ Partial Class sshControll
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(199, 22)
         Me.ToolStripMenuItem1.Text = "galsaNiat anzeigen"
         '
-        'ReadNetstatBeendenToolStripMenuItem
+        'GalsaNiaBeendenToolStripMenuItem
         '
-        Me.ReadNetstatBeendenToolStripMenuItem.Name = "ReadNetstatBeendenToolStripMenuItem"
-        Me.ReadNetstatBeendenToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
-        Me.ReadNetstatBeendenToolStripMenuItem.Text = "galsaNia beenden"
+        Me.GalsaNiaBeendenToolStripMenuItem.Name = "GalsaNiaBeendenToolStripMenuItem"
+        Me.GalsaNiaBeendenToolStripMenuItem.Size = New System.Drawing.Size(199, 22)
+        Me.GalsaNiaBeendenToolStripMenuItem.Text = "galsaNia beenden"
         '
         'timer_start
         '
@@ -448,7 +448,7 @@ Partial Class sshControll
     Friend WithEvents timer_ip As System.Windows.Forms.Timer
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ReadNetstatBeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GalsaNiaBeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox

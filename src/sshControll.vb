@@ -31,7 +31,7 @@ Public Class sshControll
         killServer()
         End
     End Sub
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub sshControll_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         ListBox1.Items.Add((Panel1.Width.ToString & " " & Panel1.Width.ToString))
         saveFormWmin = Me.Width
         saveFormHmin = Me.Height
@@ -281,7 +281,7 @@ Public Class sshControll
         ContextMenuStrip1.Hide()
     End Sub
 
-    Private Sub ReadNetstatBeendenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ReadNetstatBeendenToolStripMenuItem.Click
+    Private Sub GalsaNiaBeendenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles GalsaNiaBeendenToolStripMenuItem.Click
         Dim mda As Integer
         Using md As New class_message_dialog
             mda = md.frage_ja_nein("Wollen Sie das Programm tatsächlich beenden?")

@@ -83,7 +83,7 @@ Public Class FensterTests
         ' "galsaNia beenden" answered No keeps the program: Yes would end this test host.
         Auf(Sub()
                 Antworten(DialogResult.No)
-                f.ReadNetstatBeendenToolStripMenuItem.PerformClick()
+                f.GalsaNiaBeendenToolStripMenuItem.PerformClick()
             End Sub)
         Assert.Equal("Wollen Sie das Programm tatsächlich beenden?", Beantwortet.Last())
     End Sub
