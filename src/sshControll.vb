@@ -181,7 +181,7 @@ Public Class sshControll
             ' This waits until the process can take input, so MainWindowHandle is set. If it is
             ' still zero, nothing is reparented and h keeps its old value.
             p1.WaitForInputIdle()
-            If p1.MainWindowHandle <> CType(0, IntPtr) Then
+            If p1.MainWindowHandle <> IntPtr.Zero Then
                 SetParent(p1.MainWindowHandle, p.Handle)
                 ShowWindow(p1.MainWindowHandle, SW_MAXIMIZE)
                 h = p1.MainWindowHandle
@@ -194,8 +194,6 @@ Public Class sshControll
     End Sub
     Private Sub killServer()
         Try
-            Dim listeIDs As New SortedList
-            Dim listeProzesseMT As New SortedList
             Dim prozesse() As Process = Process.GetProcesses()
 
             For Each p As Process In prozesse
@@ -286,8 +284,8 @@ Public Class sshControll
         Using md As New class_message_dialog
             mda = md.frage_ja_nein("Wollen Sie das Programm tatsächlich beenden?")
         End Using
-        ' 7 is the result for "No"; any other answer ends the program.
-        If mda = 7 Then Exit Sub
+        ' Any answer but "No" ends the program.
+        If mda = DialogResult.No Then Exit Sub
         NotifyIcon1.Visible = False
         End
 
@@ -295,13 +293,8 @@ Public Class sshControll
 
     Private Sub NotifyIcon1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseDown
         If e.Button.Equals(Windows.Forms.MouseButtons.Right) Then
-            Dim mouseloc As Point
-
-            mouseloc.X = Cursor.Position.X
-            mouseloc.Y = Cursor.Position.Y
-
             ' The menu is shown by hand at the cursor on a right click; a left click closes it.
-            ContextMenuStrip1.Show(mouseloc)
+            ContextMenuStrip1.Show(Cursor.Position)
         End If
         If e.Button.Equals(Windows.Forms.MouseButtons.Left) Then
             ContextMenuStrip1.Hide()
@@ -362,13 +355,10 @@ Public Class sshControll
 
     End Sub
     Private Sub aendereForm(ByVal zahlI As Object)
-        Dim aktHoeheListe As Integer
         ' A positive delta grows Panel1 and moves RichTextBox2; a negative one shrinks Panel1 by
         ' its absolute value.
         If zahlI > 0 Then
             ListBox1.Items.Add("plusvorher " & ListBox1.Height.ToString)
-            aktHoeheListe = ListBox1.Height
-            aktHoeheListe += zahlI
             Panel1.Height += CInt(zahlI)
             RichTextBox2.Location = New Point(saveLabel1_x, saveLabel1_abst + Panel1.Height + Panel1.Location.Y)
             ListBox1.Items.Add("nachher " & ListBox1.Height.ToString)
